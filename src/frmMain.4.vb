@@ -42,6 +42,7 @@ Partial Public Class frmMain
                         End If
                     End If
                 End If
+                currentButtonImage = currentButtonImage.Replace("\", Path.DirectorySeparatorChar)
                 If My.Computer.FileSystem.FileExists(currentButtonImage) Then
                     btnImage.Show()
                     If isSound Then
@@ -111,6 +112,7 @@ Partial Public Class frmMain
                         End If
                     End If
                 End If
+                currentButtonImage = currentButtonImage.Replace("\", Path.DirectorySeparatorChar)
                 If My.Computer.FileSystem.FileExists(currentButtonImage) Then
                     btnImage.Show()
                     If isSound Then
@@ -174,6 +176,7 @@ Partial Public Class frmMain
                         End If
                     End If
                 End If
+                currentButtonImage = currentButtonImage.Replace("\", Path.DirectorySeparatorChar)
                 If My.Computer.FileSystem.FileExists(currentButtonImage) Then
                     btnImage.Show()
                     If isSound Then
@@ -237,6 +240,7 @@ Partial Public Class frmMain
                         End If
                     End If
                 End If
+                currentButtonImage = currentButtonImage.Replace("\", Path.DirectorySeparatorChar)
                 If My.Computer.FileSystem.FileExists(currentButtonImage) Then
                     btnImage.Show()
                     If isSound Then
@@ -300,6 +304,7 @@ Partial Public Class frmMain
                         End If
                     End If
                 End If
+                currentButtonImage = currentButtonImage.Replace("\", Path.DirectorySeparatorChar)
                 If My.Computer.FileSystem.FileExists(currentButtonImage) Then
                     btnImage.Show()
                     If isSound Then
@@ -383,14 +388,14 @@ Partial Public Class frmMain
                             Process.Start(My.Application.Info.DirectoryPath & "\MakeLink.exe", Chr(34) & externalAddonsDir & "\CDAudioAsOgg\" & itm.folder & Chr(34) & " " & Chr(34) & localAddonsDir & "\" & itm.folder & Chr(34))
                         Else
                             ' The True argument lets the copy overwrite existing files.
-                            My.Computer.FileSystem.CopyDirectory(externalAddonsDir & "\CDAudioAsOgg\" & itm.folder, localAddonsDir & "\" & itm.folder, True)
+                            My.Computer.FileSystem.CopyDirectory(localAddonsDir & "\" & itm.folder, externalAddonsDir & "\CDAudioAsOgg\" & itm.folder, True)
                         End If
                     Else
                         My.Computer.FileSystem.CreateDirectory(externalAddonsDir & "\" & itm.folder)
                         If chkJunction.Checked = True Then
                             Process.Start(My.Application.Info.DirectoryPath & "\MakeLink.exe", Chr(34) & externalAddonsDir & "\" & itm.folder & Chr(34) & " " & Chr(34) & localAddonsDir & "\" & itm.folder & Chr(34))
                         Else
-                            My.Computer.FileSystem.CopyDirectory(externalAddonsDir & "\" & itm.folder, localAddonsDir & "\" & itm.folder, True)
+                            My.Computer.FileSystem.CopyDirectory(localAddonsDir & "\" & itm.folder, externalAddonsDir & "\" & itm.folder, True)
                         End If
                     End If
                     logData("Installing: " & itm.name)
