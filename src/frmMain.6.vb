@@ -11,13 +11,6 @@ Partial Public Class frmMain
         Dim decription As String
     End Structure
 
-    Private Structure ColorStruct
-        Dim r As Integer
-        Dim g As Integer
-        Dim b As Integer
-        Dim a As Integer
-    End Structure
-
     ''' <summary>
     ''' Asks four times, then runs MakeLink.exe from the application folder with "/D" on each direct
     ''' subfolder of the chosen directory. Answering No at any prompt, or cancelling the picker,

@@ -10,9 +10,10 @@ Partial Public Class frmMain
     ''' The fields are plain Integers, and nothing here limits them to 0-255.
     ''' </summary>
     Structure ColorStruct
-        Public Red As Integer
-        Public Green As Integer
-        Public Blue As Integer
+        Public r As Integer
+        Public g As Integer
+        Public b As Integer
+        Public a As Integer
 
         ''' <summary>
         ''' This is an ordinary method, not a constructor, because Visual Basic constructors must be
@@ -20,9 +21,9 @@ Partial Public Class frmMain
         ''' value instead, e.g. c.ColorStruct(255, 0, 0).
         ''' </summary>
         Public Sub ColorStruct(ByVal r As Integer, ByVal g As Integer, ByVal b As Integer)
-            Red = r
-            Green = g
-            Blue = b
+            Me.r = r
+            Me.g = g
+            Me.b = b
         End Sub
     End Structure
 
