@@ -90,6 +90,37 @@ Public MustInherit Class LmmTest
 
     Protected ReadOnly Yes As Action(Of Form) = Sub(f) f.DialogResult = DialogResult.Yes
     Protected ReadOnly No As Action(Of Form) = Sub(f) f.DialogResult = DialogResult.No
+    Protected ReadOnly OK As Action(Of Form) = Sub(f) f.DialogResult = DialogResult.OK
+
+    Protected Function ChooseColour(ByVal c As Color) As Action(Of Form)
+        Return Sub(f)
+                   Main.cdColors.Color = c
+                   f.DialogResult = DialogResult.OK
+               End Sub
+    End Function
+
+    Protected Function ChooseFolder(ByVal folder As String) As Action(Of Form)
+        Return Sub(f)
+                   Main.fbdDirectory.SelectedPath = folder
+                   f.DialogResult = DialogResult.OK
+               End Sub
+    End Function
+
+    ''' <summary>Selects an add-on in its list and ticks or unticks it, as a click on its box does.</summary>
+    Protected Shared Sub Tick(ByVal list As CheckedListBox, ByVal name As String, ByVal value As Boolean)
+        list.SelectedItem = name
+        list.SetItemChecked(list.SelectedIndex, value)
+    End Sub
+
+    ''' <summary>Waits up to ten seconds for what a started process does.</summary>
+    Protected Shared Sub WaitFor(ByVal condition As Func(Of Boolean))
+        Dim until As Date = Date.Now.AddSeconds(10)
+        While Not condition() AndAlso Date.Now < until
+            Application.DoEvents()
+            Threading.Thread.Sleep(50)
+        End While
+        Assert.True(condition())
+    End Sub
 
     ''' <summary>Types a path into an open-file dialog and presses Open.</summary>
     Protected Shared Function Pick(ByVal file As String) As Action(Of Form)
