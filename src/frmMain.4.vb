@@ -466,6 +466,8 @@ Partial Public Class frmMain
             If (checkColorStyle.Equals("foo")) Then
                 cbScrambleColors.Checked = False
                 cbScrambleColors.FlatStyle = FlatStyle.Flat
+                ' Unticking raises CheckedChanged, which writes the key; it stays missing.
+                Call New IniReader(localPrefsIni).DeleteKey("UserPrefs", "ScrambleTeamplayColors")
             Else
                 cbScrambleColors.Checked = localPrefs.ReadBoolean("UserPrefs", "ScrambleTeamplayColors", True)
                 cbScrambleColors.FlatStyle = FlatStyle.Standard

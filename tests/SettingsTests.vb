@@ -37,6 +37,8 @@ Public Class SettingsTests
         Assert.Equal(otherPrefs, Setting("Directories", "LocalPrefsIni"))
         Assert.Equal(Color.FromArgb(255, 0, 255, 0), Main.btnTeamBColor.BackColor)
         Assert.Equal(FlatStyle.Flat, Main.btnTeamAColor.FlatStyle)
+        Assert.Equal(FlatStyle.Flat, Main.cbScrambleColors.FlatStyle)
+        Assert.Equal({"[UserPrefs]", "TeamColorTeamB=""0 255 0 255"""}, File.ReadAllLines(otherPrefs))
 
         Directory.CreateDirectory(Path.Combine(otherAddons, "more"))
         WriteFile(Path.Combine(otherAddons, "more.lmm"), "[LMM]", "Name=More", "Folder=more", "Tab=5")
