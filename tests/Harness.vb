@@ -1,5 +1,3 @@
-Imports System.Reflection
-
 <Assembly: CollectionBehavior(DisableTestParallelization:=True)>
 
 ''' <summary>
@@ -162,6 +160,7 @@ Public MustInherit Class LmmTest
             Main.Close()
             Main.Dispose()
         End If
+        Directory.Delete(Work, True)
     End Sub
 
 End Class
