@@ -49,7 +49,9 @@ Partial Public Class frmMain
                         btnImage.Image = My.Resources.sound
                     Else
                         ' The thumbnail is always 95 by 95, whatever the source's aspect ratio.
-                        btnImage.Image = Image.FromFile(currentButtonImage).GetThumbnailImage(95, 95, Nothing, Nothing)
+                        Using fullImage As Image = Image.FromFile(currentButtonImage)
+                            btnImage.Image = fullImage.GetThumbnailImage(95, 95, Nothing, Nothing)
+                        End Using
                     End If
                 Else
                     btnImage.Hide()
@@ -71,7 +73,9 @@ Partial Public Class frmMain
                             fullImageFrame.pbLargeImage.Show()
                             fullImageFrame.pbLargeImage.ImageLocation = currentButtonImage
                             ' The picture box is sized to the image's own pixel size.
-                            fullImageFrame.pbLargeImage.Size = Image.FromFile(currentButtonImage).Size
+                            Using fullImage As Image = Image.FromFile(currentButtonImage)
+                                fullImageFrame.pbLargeImage.Size = fullImage.Size
+                            End Using
                         Else
                             fullImageFrame.pbLargeImage.Show()
                             fullImageFrame.pbLargeImage.Image = My.Resources.help
@@ -118,7 +122,9 @@ Partial Public Class frmMain
                     If isSound Then
                         btnImage.Image = My.Resources.sound
                     Else
-                        btnImage.Image = Image.FromFile(currentButtonImage).GetThumbnailImage(95, 95, Nothing, Nothing)
+                        Using fullImage As Image = Image.FromFile(currentButtonImage)
+                            btnImage.Image = fullImage.GetThumbnailImage(95, 95, Nothing, Nothing)
+                        End Using
                     End If
                 Else
                     btnImage.Hide()
@@ -135,7 +141,9 @@ Partial Public Class frmMain
                         If My.Computer.FileSystem.FileExists(currentButtonImage) Then
                             fullImageFrame.pbLargeImage.Show()
                             fullImageFrame.pbLargeImage.ImageLocation = currentButtonImage
-                            fullImageFrame.pbLargeImage.Size = Image.FromFile(currentButtonImage).Size
+                            Using fullImage As Image = Image.FromFile(currentButtonImage)
+                                fullImageFrame.pbLargeImage.Size = fullImage.Size
+                            End Using
                         Else
                             fullImageFrame.pbLargeImage.Show()
                             fullImageFrame.pbLargeImage.Image = My.Resources.help
@@ -182,7 +190,9 @@ Partial Public Class frmMain
                     If isSound Then
                         btnImage.Image = My.Resources.sound
                     Else
-                        btnImage.Image = Image.FromFile(currentButtonImage).GetThumbnailImage(95, 95, Nothing, Nothing)
+                        Using fullImage As Image = Image.FromFile(currentButtonImage)
+                            btnImage.Image = fullImage.GetThumbnailImage(95, 95, Nothing, Nothing)
+                        End Using
                     End If
                 Else
                     btnImage.Hide()
@@ -199,7 +209,9 @@ Partial Public Class frmMain
                         If My.Computer.FileSystem.FileExists(currentButtonImage) Then
                             fullImageFrame.pbLargeImage.Show()
                             fullImageFrame.pbLargeImage.ImageLocation = currentButtonImage
-                            fullImageFrame.pbLargeImage.Size = Image.FromFile(currentButtonImage).Size
+                            Using fullImage As Image = Image.FromFile(currentButtonImage)
+                                fullImageFrame.pbLargeImage.Size = fullImage.Size
+                            End Using
                         Else
                             fullImageFrame.pbLargeImage.Show()
                             fullImageFrame.pbLargeImage.Image = My.Resources.help
@@ -246,7 +258,9 @@ Partial Public Class frmMain
                     If isSound Then
                         btnImage.Image = My.Resources.sound
                     Else
-                        btnImage.Image = Image.FromFile(currentButtonImage).GetThumbnailImage(95, 95, Nothing, Nothing)
+                        Using fullImage As Image = Image.FromFile(currentButtonImage)
+                            btnImage.Image = fullImage.GetThumbnailImage(95, 95, Nothing, Nothing)
+                        End Using
                     End If
                 Else
                     btnImage.Hide()
@@ -263,7 +277,9 @@ Partial Public Class frmMain
                         If My.Computer.FileSystem.FileExists(currentButtonImage) Then
                             fullImageFrame.pbLargeImage.Show()
                             fullImageFrame.pbLargeImage.ImageLocation = currentButtonImage
-                            fullImageFrame.pbLargeImage.Size = Image.FromFile(currentButtonImage).Size
+                            Using fullImage As Image = Image.FromFile(currentButtonImage)
+                                fullImageFrame.pbLargeImage.Size = fullImage.Size
+                            End Using
                         Else
                             fullImageFrame.pbLargeImage.Show()
                             fullImageFrame.pbLargeImage.Image = My.Resources.help
@@ -310,7 +326,9 @@ Partial Public Class frmMain
                     If isSound Then
                         btnImage.Image = My.Resources.sound
                     Else
-                        btnImage.Image = Image.FromFile(currentButtonImage).GetThumbnailImage(95, 95, Nothing, Nothing)
+                        Using fullImage As Image = Image.FromFile(currentButtonImage)
+                            btnImage.Image = fullImage.GetThumbnailImage(95, 95, Nothing, Nothing)
+                        End Using
                     End If
                 Else
                     btnImage.Hide()
@@ -328,7 +346,9 @@ Partial Public Class frmMain
                         If My.Computer.FileSystem.FileExists(currentButtonImage) Then
                             fullImageFrame.pbLargeImage.Show()
                             fullImageFrame.pbLargeImage.ImageLocation = currentButtonImage
-                            fullImageFrame.pbLargeImage.Size = Image.FromFile(currentButtonImage).Size
+                            Using fullImage As Image = Image.FromFile(currentButtonImage)
+                                fullImageFrame.pbLargeImage.Size = fullImage.Size
+                            End Using
                         Else
                             fullImageFrame.pbLargeImage.Show()
                             fullImageFrame.pbLargeImage.Image = My.Resources.help
@@ -402,6 +422,8 @@ Partial Public Class frmMain
                 End If
             End If
         Catch ex As Exception
+            ' A failed install or removal keeps the box as it was.
+            e.NewValue = e.CurrentValue
             logData(ex)
         End Try
     End Sub
