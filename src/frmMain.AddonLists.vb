@@ -15,14 +15,12 @@ Partial Public Class frmMain
     Private Sub clbTextures_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles clbTextures.SelectedIndexChanged
         Try
             Dim itm As modData
-            Dim itmlist As Object
             Dim isSound As Boolean
 
             ' Clearing the selection, as the tab change does, raises this event with nothing
             ' selected. The count check then leaves the label and preview as they are.
             If clbTextures.SelectedItems.Count > 0 Then
-                itmlist = modDataList.Item(clbTextures.SelectedItem)
-                itm = CType(itmlist, modData)
+                itm = modDataList.Item(clbTextures.SelectedItem)
 
                 lblInfo.Text = itm.decription & vbCrLf & "by: " & itm.author
                 isSound = False
@@ -95,12 +93,10 @@ Partial Public Class frmMain
     Private Sub clbSounds_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles clbSounds.SelectedIndexChanged
         Try
             Dim itm As modData
-            Dim itmlist As Object
             Dim isSound As Boolean
 
             If clbSounds.SelectedItems.Count > 0 Then
-                itmlist = modDataList.Item(clbSounds.SelectedItem)
-                itm = CType(itmlist, modData)
+                itm = modDataList.Item(clbSounds.SelectedItem)
                 lblInfo.Text = itm.decription & vbCrLf & "by: " & itm.author
                 isSound = False
                 currentButtonImage = localAddonsDir & "\" & itm.folder & ".jpg"
@@ -163,12 +159,10 @@ Partial Public Class frmMain
     Private Sub clbInterface_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles clbInterface.SelectedIndexChanged
         Try
             Dim itm As modData
-            Dim itmlist As Object
             Dim isSound As Boolean
 
             If clbInterface.SelectedItems.Count > 0 Then
-                itmlist = modDataList.Item(clbInterface.SelectedItem)
-                itm = CType(itmlist, modData)
+                itm = modDataList.Item(clbInterface.SelectedItem)
                 lblInfo.Text = itm.decription & vbCrLf & "by: " & itm.author
                 isSound = False
                 currentButtonImage = localAddonsDir & "\" & itm.folder & ".jpg"
@@ -231,12 +225,10 @@ Partial Public Class frmMain
     Private Sub clbMusic_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles clbMusic.SelectedIndexChanged
         Try
             Dim itm As modData
-            Dim itmlist As Object
             Dim isSound As Boolean
 
             If clbMusic.SelectedItems.Count > 0 Then
-                itmlist = modDataList.Item(clbMusic.SelectedItem)
-                itm = CType(itmlist, modData)
+                itm = modDataList.Item(clbMusic.SelectedItem)
                 lblInfo.Text = itm.decription & vbCrLf & "by: " & itm.author
                 isSound = False
                 currentButtonImage = localAddonsDir & "\" & itm.folder & ".jpg"
@@ -299,12 +291,10 @@ Partial Public Class frmMain
     Private Sub clbOther_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles clbOther.SelectedIndexChanged
         Try
             Dim itm As modData
-            Dim itmlist As Object
             Dim isSound As Boolean
 
             If clbOther.SelectedItems.Count > 0 Then
-                itmlist = modDataList.Item(clbOther.SelectedItem)
-                itm = CType(itmlist, modData)
+                itm = modDataList.Item(clbOther.SelectedItem)
                 lblInfo.Text = itm.decription & vbCrLf & "by: " & itm.author
                 isSound = False
                 currentButtonImage = localAddonsDir & "\" & itm.folder & ".jpg"
@@ -374,11 +364,9 @@ Partial Public Class frmMain
             If listPopulated Then
                 Dim clb As CheckedListBox = sender
                 Dim itm As modData
-                Dim itmlist As Object
-                ' The item acted on is the list's current selection, and its index comes from
+                    ' The item acted on is the list's current selection, and its index comes from
                 ' SelectedIndex.
-                itmlist = modDataList.Item(clb.SelectedItem)
-                itm = CType(itmlist, modData)
+                itm = modDataList.Item(clb.SelectedItem)
 
                 Dim index As Integer = clb.SelectedIndex
                 Dim value As Boolean = clb.GetItemChecked(index)

@@ -89,11 +89,10 @@ Partial Public Class frmMain
             ' The typed path is already saved before this check. If the first-run dialog is
             ' cancelled, the form closes with that path still stored.
             If My.Computer.FileSystem.FileExists(localPrefsIni) = False Then
-                Dim frmTemp As New dlgFirstRun
-                Dim dres = frmTemp.ShowDialog()
-                If dres = Windows.Forms.DialogResult.OK Then
+                Dim firstRun As New dlgFirstRun
+                If firstRun.ShowDialog() = Windows.Forms.DialogResult.OK Then
                     ' The path returned by the dialog replaces the typed one in settings.ini.
-                    localPrefsIni = frmTemp.iniFile
+                    localPrefsIni = firstRun.iniFile
                     Dim Read2 As New IniReader(My.Application.Info.DirectoryPath & "\settings.ini")
                     Read2.Write("Directories", "LocalPrefsIni", localPrefsIni)
                     tabPane.SelectTab(5)
@@ -411,8 +410,7 @@ Partial Public Class frmMain
                 ofdOpenFile.InitialDirectory = localPrefsIni
                 Dim result As DialogResult = ofdOpenFile.ShowDialog()
                 If result = Windows.Forms.DialogResult.OK Then
-                    Dim newIni As String = ofdOpenFile.FileName
-                    Dim Read As New IniReader(newIni)
+                    Dim Read As New IniReader(ofdOpenFile.FileName)
                     Dim Write As New IniReader(localPrefsIni)
                     ' The range 0 to 17 covers the 18 entries of strNames and colorTeam.
                     For i = 0 To 17
@@ -443,13 +441,13 @@ Partial Public Class frmMain
             ' clipboard.
             If e.Button = Windows.Forms.MouseButtons.Right Then
                 logData("Log on clipboard")
-                Dim x As String = New String("LMM1 Log:")
+                Dim logText As String = "LMM1 Log:"
                 Dim i As Integer = 0
                 For i = 0 To lbLog.Items.Count - 1
-                    x += vbCrLf + lbLog.Items.Item(i)
+                    logText += vbCrLf + lbLog.Items.Item(i)
                 Next
                 My.Computer.Clipboard.Clear()
-                My.Computer.Clipboard.SetText(x)
+                My.Computer.Clipboard.SetText(logText)
             End If
         Catch ex As Exception
             logData(ex)
