@@ -95,7 +95,7 @@ Partial Public Class frmMain
                     localPrefsIni = firstRun.iniFile
                     Dim Read2 As New IniReader(My.Application.Info.DirectoryPath & "\settings.ini")
                     Read2.Write("Directories", "LocalPrefsIni", localPrefsIni)
-                    tabPane.SelectTab(5)
+                    tabPane.SelectTab(TabPage5)
                 Else
                     Close()
                     Exit Sub

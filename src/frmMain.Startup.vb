@@ -16,7 +16,7 @@ Partial Public Class frmMain
         logFileStream = New FileStream(My.Application.Info.DirectoryPath & "\lmm.log", FileMode.Create, FileAccess.Write)
         logStreamWriter = New StreamWriter(logFileStream)
         logStreamWriter.BaseStream.Seek(0, SeekOrigin.End)
-        logStreamWriter.WriteLine(DateTime.Now.ToString & vbTab & "| -" & vbTab & "| LMM Version 0.9 SVN")
+        logStreamWriter.WriteLine(DateTime.Now.ToString & vbTab & "| -" & vbTab & "| LMM Version " & strVersion)
         ' The log is opened before this Try, so a failure to create or open it is not caught or
         ' logged here.
         Try
@@ -64,7 +64,7 @@ Partial Public Class frmMain
                         'write INI
                         Dim settingsIni As IniReader = New IniReader(My.Application.Info.DirectoryPath & "\settings.ini")
                         settingsIni.Write("Directories", "LocalPrefsIni", localPrefsIni)
-                        tabPane.SelectTab(6)
+                        tabPane.SelectTab(TabPage6)
                     Else
                         Me.Close()
                         Exit Sub
@@ -108,7 +108,7 @@ Partial Public Class frmMain
                     'write INI
                     Dim settingsIni As IniReader = New IniReader(My.Application.Info.DirectoryPath & "\settings.ini")
                     settingsIni.Write("Directories", "LocalPrefsIni", localPrefsIni)
-                    tabPane.SelectTab(6)
+                    tabPane.SelectTab(TabPage6)
                 Else
                     Me.Close()
                     Exit Sub
