@@ -487,20 +487,19 @@ Partial Public Class frmMain
 
                         If Read.SectionExists(selectedPreset) Then
                             For i = 0 To 17
-                                Dim rr As String = Read.ReadString(selectedPreset, strNames(i))
+                                Dim presetColor As String = Read.ReadString(selectedPreset, strNames(i))
                                 ' Only keys present in the preset are written, and other colours
                                 ' in the preferences file keep their values. This is why the
                                 ' prompt says "some" colours.
-                                If Not String.IsNullOrEmpty(rr) Then
-                                    Write.Write("UserPrefs", strNames(i), rr)
+                                If Not String.IsNullOrEmpty(presetColor) Then
+                                    Write.Write("UserPrefs", strNames(i), presetColor)
                                 End If
                             Next
                             ' The "foo" default tells a missing key apart from a stored value,
                             ' which ReadBoolean's own default cannot do. Without it, a missing key
                             ' would write True.
                             If Not Read.ReadString(selectedPreset, "ScrambleTeamplayColors", "foo").Equals("foo") Then
-                                Dim rr As Boolean = Read.ReadBoolean(selectedPreset, "ScrambleTeamplayColors", True)
-                                Write.Write("UserPrefs", "ScrambleTeamplayColors", rr)
+                                Write.Write("UserPrefs", "ScrambleTeamplayColors", Read.ReadBoolean(selectedPreset, "ScrambleTeamplayColors", True))
                             End If
                             ' -2 is the "missing" sentinel. Only values from -1 to 2 are written
                             ' to the preferences file. The field is assigned before the range

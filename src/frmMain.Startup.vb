@@ -87,8 +87,8 @@ Partial Public Class frmMain
 
             ' A missing destination folder is only logged. Loading continues, and every mod will
             ' then show as not installed.
-            Dim DirectoryInfoLocalDir = New DirectoryInfo(externalAddonsDir)
-            If Not DirectoryInfoLocalDir.Exists Then
+            Dim DirectoryInfoExternalDir = New DirectoryInfo(externalAddonsDir)
+            If Not DirectoryInfoExternalDir.Exists Then
                 logData("Addon destination folder does not exist.")
                 logData(externalAddonsDir)
             End If
