@@ -15,11 +15,6 @@ Partial Public Class frmMain
         Public b As Integer
         Public a As Integer
 
-        ''' <summary>
-        ''' This is an ordinary method, not a constructor, because Visual Basic constructors must be
-        ''' named New. Writing New ColorStruct(r, g, b) will not compile. Call it on an existing
-        ''' value instead, e.g. c.ColorStruct(255, 0, 0).
-        ''' </summary>
         Public Sub ColorStruct(ByVal r As Integer, ByVal g As Integer, ByVal b As Integer)
             Me.r = r
             Me.g = g
@@ -30,10 +25,6 @@ Partial Public Class frmMain
     'Required by the Windows Form Designer
     Private components As System.ComponentModel.IContainer
 
-    ''' <summary>
-    ''' These are WithEvents fields, so assigning a new control to one moves its Handles event
-    ''' handlers from the old object to the new one.
-    ''' </summary>
     Friend WithEvents clbTextures As System.Windows.Forms.CheckedListBox
     Friend WithEvents tabPane As System.Windows.Forms.TabControl
     Friend WithEvents TabPage1 As System.Windows.Forms.TabPage
@@ -106,23 +97,16 @@ Partial Public Class frmMain
     Friend WithEvents tabIcons As System.Windows.Forms.ImageList
     Friend WithEvents chkTextTabs As System.Windows.Forms.CheckBox
 
-    ''' <summary>
-    ''' Visual Basic array bounds are upper indexes, so this holds 18 entries, indexed 0 to 17.
-    ''' </summary>
     Private colorTeam(17) As ColorStruct
     Private Const strVersion As String = "0.9 SVN"
     Private intTeamplayColors As Integer = -1
     Private localAddonsDir As String
     Private externalAddonsDir As String
     Private localPrefsIni As String
-    ''' <summary>
-    ''' A Visual Basic Collection is 1-based, so the first item is modDataList(1), and index 0
-    ''' raises an error.
-    ''' </summary>
     Private modDataList As New Collection
     Private listPopulated As Boolean = False
     ''' <summary>
-    ''' This also has 18 entries (0 to 17), the same length as colorTeam.
+    ''' This has 18 entries (0 to 17), the same length as colorTeam.
     ''' </summary>
     Private strNames(17) As String
     Private logCounter As Integer = 1
@@ -133,10 +117,6 @@ Partial Public Class frmMain
     Private logStreamWriter As StreamWriter
     Private fullImageFrame As frmImage
 
-    ''' <summary>
-    ''' The WithEvents controls stay Nothing until InitializeComponent runs, so it must come before
-    ''' any code that uses them.
-    ''' </summary>
     Public Sub New()
         InitializeComponent()
     End Sub
@@ -144,11 +124,7 @@ Partial Public Class frmMain
     'Form overrides dispose to clean up the component list.
     <System.Diagnostics.DebuggerNonUserCode()> _
     Protected Overrides Sub Dispose(ByVal disposing As Boolean)
-        ' The Finally block makes sure the base form is disposed even when disposing the
-        ' components throws.
         Try
-            ' When disposing is False, other managed objects must not be touched. components is
-            ' Nothing when the designer created none.
             If disposing AndAlso components IsNot Nothing Then
                 components.Dispose()
             End If
