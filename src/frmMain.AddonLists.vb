@@ -364,7 +364,7 @@ Partial Public Class frmMain
             If listPopulated Then
                 Dim clb As CheckedListBox = sender
                 Dim itm As modData
-                    ' The item acted on is the list's current selection, and its index comes from
+                ' The item acted on is the list's current selection, and its index comes from
                 ' SelectedIndex.
                 itm = modDataList.Item(clb.SelectedItem)
 
